@@ -1,0 +1,51 @@
+Imports System.Xml
+Imports System.Xml.Serialization
+Imports System.IO
+
+Public Class Lang
+    Friend Shared s As New Sentences
+
+
+    ''' <summary>
+    ''' Overwrites dummylang.xml in the working directory. Returns 0 on success and -1 on any
+    ''' failure.
+    ''' </summary>
+    Friend Shared Function SaveLang() As Integer
+
+        Try
+            Dim serializer As New XmlSerializer(GetType(Sentences))
+            Dim fs As New FileStream("dummylang.xml", FileMode.Create)
+
+            serializer.Serialize(fs, s)
+            fs.Close()
+        Catch
+            Return -1
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' A missing or malformed file shows the error and returns -1 before s is assigned, so the
+    ''' previous texts stay.
+    ''' </summary>
+    Friend Shared Function LoadLang(ByVal locale_symbol As String) As Integer
+        Try
+            Dim serializer As New XmlSerializer(GetType(Sentences))
+            Dim fs As New FileStream(frmMain.appdata_local_path & "\" & locale_symbol & ".xml", FileMode.Open)
+            Dim settings As New XmlReaderSettings()
+            ' DTDs are rejected and no external resources are resolved.
+            settings.DtdProcessing = DtdProcessing.Prohibit
+            settings.XmlResolver = Nothing
+            Dim reader As XmlReader = XmlReader.Create(fs, settings)
+
+            s = serializer.Deserialize(reader)
+            fs.Close()
+            If s Is Nothing = True Then Return -1
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Return -1
+        End Try
+
+
+    End Function
+
+End Class
