@@ -328,3 +328,11 @@ Public Class USBIO
     Public Declare Function uio_seldev Lib "vbausbio.dll" (ByVal p1 As Integer) As Integer
 
 End Class
+
+''' <summary>
+''' The program-wide settings: ini is loaded by frmMain at start, kp by frmSettings.LoadKensaPar.
+''' </summary>
+Public Module Globals
+    Public ini As Init
+    Public kp As KensaPar
+End Module
