@@ -39,6 +39,7 @@ Public Module Ui
             tmr.Start()
         End If
         Shown.Clear()
+        Answers.Clear()
         Dim m As NORTERIA.frmMain = P.Forms.frmMain
         m.appdata_local_path = Dir
         m.norteria_fnc = mode
