@@ -14,6 +14,7 @@ Module EasyInspector
         Dim listener As New TcpListener(IPAddress.Loopback, 50000 + id)
         Dim enc As New System.Text.UTF8Encoding(False)
         Dim ending As Boolean = False
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
         Console.WriteLine("EasyInspector stand-in " & id & " on port " & (50000 + id))
 

@@ -96,7 +96,7 @@ Public Module Ui
                     If Answers.Count > 0 AndAlso TypeOf Answers.Peek() Is MsgBoxResult Then r = CType(Answers.Dequeue(), MsgBoxResult)
                     f.DialogResult = CType(r, DialogResult)
                 Case "DialogForm"
-                    If Answers.Count = 0 OrElse TypeOf Answers.Peek() IsNot String Then Continue For
+                    If Answers.Count = 0 OrElse TypeOf Answers.Peek() IsNot String Then Answers.Enqueue("")
                     Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                     Dim path As String = CStr(Answers.Dequeue())
                     If path = "" Then
@@ -107,8 +107,12 @@ Public Module Ui
                         CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Button).PerformClick()
                     End If
                 Case Else
-                    If Answers.Count = 0 OrElse TypeOf Answers.Peek() IsNot Action(Of Form) Then Continue For
-                    CType(Answers.Dequeue(), Action(Of Form))(f)
+                    If Answers.Count > 0 AndAlso TypeOf Answers.Peek() Is Action(Of Form) Then
+                        CType(Answers.Dequeue(), Action(Of Form))(f)
+                    Else
+                        Shown.Add("unexpected " & f.Name)
+                        f.DialogResult = DialogResult.Cancel
+                    End If
             End Select
         Next
     End Sub
