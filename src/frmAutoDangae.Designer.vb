@@ -59,6 +59,7 @@ Partial Class frmAutoDangae
         '
         'btnOK
         '
+        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Location = New System.Drawing.Point(226, 130)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(86, 26)

@@ -1,9 +1,6 @@
 ''' <summary>
 ''' Auto-changeover options. Only their values are kept, through Init (frmMain Load and Closing).
+''' OK ends the dialog through its DialogResult, which hides the form and keeps its values.
 ''' </summary>
 Public Class frmAutoDangae
-
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        Me.Hide()
-    End Sub
 End Class
