@@ -664,7 +664,7 @@ Public Class frmSettings
     End Sub
 
 
-    Dim default_masterdir As String = frmMain.appdata_local_path & "\Master"
+    Dim default_masterdir As String = IO.Path.Combine(frmMain.appdata_local_path, "Master")
     Dim tmpfname As String
 
     Private Sub en_dgvNetCam_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles en_dgvNetCam.CellContentClick
@@ -838,7 +838,7 @@ Public Class frmSettings
             sTmp = frmMain.Communicate(-1, "M0," & fname, 1, True)
             ' A copy saved in the Master folder is stored by its bare name, following the same
             ' rule as the browse button.
-            If IO.Path.GetDirectoryName(fname) = frmMain.appdata_local_path & "\Master" Then
+            If IO.Path.GetDirectoryName(fname) = default_masterdir Then
                 en_dgvNetCam.Item(1, i).Value = IO.Path.GetFileName(fname)
             Else
                 en_dgvNetCam.Item(1, i).Value = fname

@@ -69,7 +69,7 @@ Public Module Ui
         Loop While Now < t
     End Sub
 
-    ''' <summary>Clicks a button; the modal windows it opens are answered from Answers.</summary>
+    ''' <summary>Clicks a button; the modal windows it opens are answered from Answers (clicks inside them run after the answering tick, so that the windows they open are answered too).</summary>
     Public Sub Click(ByVal b As Button)
         b.PerformClick()
         Pump()
@@ -104,11 +104,13 @@ Public Module Ui
                     Else
                         Dim fd As Type = GetType(FileDialog)
                         CType(fd.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), ComboBox).Text = path
-                        CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Button).PerformClick()
+                        Dim ok As Button = CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Button)
+                        f.BeginInvoke(New MethodInvoker(AddressOf ok.PerformClick))
                     End If
                 Case Else
                     If Answers.Count > 0 AndAlso TypeOf Answers.Peek() Is Action(Of Form) Then
-                        CType(Answers.Dequeue(), Action(Of Form))(f)
+                        Dim act As Action(Of Form) = CType(Answers.Dequeue(), Action(Of Form))
+                        f.BeginInvoke(New MethodInvoker(Sub() act(f)))
                     Else
                         Shown.Add("unexpected " & f.Name)
                         f.DialogResult = DialogResult.Cancel
