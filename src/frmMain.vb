@@ -25,14 +25,13 @@ Public Class frmMain
         IO.Directory.CreateDirectory(appdata_local_path & "\Settings")
         IO.Directory.CreateDirectory(appdata_local_path & "\Master")
 
-        ini = Nothing
         Try
             Using fs As New IO.FileStream(appdata_local_path & "\init.xml", IO.FileMode.Open)
                 ini = CType(New System.Xml.Serialization.XmlSerializer(GetType(Init)).Deserialize(fs), Init)
             End Using
         Catch ex As Exception
+            ini = New Init
         End Try
-        If IsNothing(ini) Then ini = New Init
 
         If ini.lang <> "Default" Then Lang.LoadLang(ini.lang)
 
