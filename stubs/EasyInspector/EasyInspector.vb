@@ -1,10 +1,6 @@
 ' Stand-in for the inspection program (EasyInspector), a host program that can't be had here.
 ' Started as "EasyInspector.exe ID", it listens on 127.0.0.1, port 50000 + ID, and answers each
 ' command line with one line. It prints every command it gets.
-Imports System.Drawing
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 
 Module EasyInspector
     Private master As Bitmap = Nothing

@@ -1,8 +1,6 @@
 ' Stand-in for a network camera, a device that can't be had here. Started as
 ' "NetCam.exe port user password image.jpg", it serves the image over HTTP on 127.0.0.1 to requests
 ' whose Basic credentials match, and answers 401 to all others.
-Imports System.IO
-Imports System.Net
 
 Module NetCam
     Sub Main(ByVal args() As String)

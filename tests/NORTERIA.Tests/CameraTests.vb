@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>The network-camera mode (started with 1): its list, the snapshot from the camera stand-in, master and inspection.</summary>
 <TestFixture>
 Public Class CameraTests

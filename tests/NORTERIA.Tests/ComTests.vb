@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>The communication group of the "effective after reboot" tab, and the licence behind it.</summary>
 <TestFixture>
 Public Class ComTests

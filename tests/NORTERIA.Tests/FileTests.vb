@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>Save and Save As write the settings XML and its list; Open and the main window's combo load another file.</summary>
 <TestFixture>
 Public Class FileTests

@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>The jobs that boot and command the inspection programs (the stand-in in stubs/) over TCP.</summary>
 <TestFixture>
 Public Class InspectorTests

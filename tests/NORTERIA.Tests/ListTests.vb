@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>The settings window's connection list: Add/Insert with their checks, Delete, Up/Down, the grid's prompts, OK.</summary>
 <TestFixture>
 Public Class ListTests

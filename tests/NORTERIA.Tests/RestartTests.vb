@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>init.xml: every Init field kept across a restart, the language, the boot delay, the auto-changeover dialog.</summary>
 <TestFixture>
 Public Class RestartTests

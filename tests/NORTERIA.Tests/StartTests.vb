@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 <Assembly: Apartment(Threading.ApartmentState.STA)>
 
 <TestFixture>

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>
 ''' Drives the program as a user would: starts and ends it in a fresh folder, and answers its modal
 ''' windows (message boxes, file dialogs and the program's own dialogs) from a queue of answers.

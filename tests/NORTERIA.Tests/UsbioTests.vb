@@ -1,5 +1,3 @@
-Imports P = NORTERIA.My.MyProject
-
 ''' <summary>The I/O unit screen: without the unit (its Windows DLLs), each button ends in the code's own message.</summary>
 <TestFixture>
 Public Class UsbioTests
