@@ -5,9 +5,9 @@ Public Class frmImgView
         Dim fname As String = Std.MakeFName("Select folder and filename to save the image.", System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "JPG")
         If fname <> "" Then
             Dim src As String = frmMain.appdata_local_path & "\nc.jpg"
-            ' The saved file is a byte copy of nc.jpg, and File.Copy fails if fname already
-            ' exists.
-            File.Copy(src, fname)
+            ' The saved file is a byte copy of nc.jpg. The save dialog has already asked before
+            ' an existing file is replaced.
+            File.Copy(src, fname, True)
         End If
     End Sub
 

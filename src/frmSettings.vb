@@ -81,8 +81,9 @@ Public Class frmSettings
         ' Returns 0 when the list is loaded, 1 when the file is absent (the grid is left
         ' unchanged) and -1 on error.
         If IO.File.Exists(fname) Then
+            Dim sr As IO.StreamReader = Nothing
             Try
-                Dim sr As New IO.StreamReader(fname, System.Text.Encoding.UTF8)
+                sr = New IO.StreamReader(fname, System.Text.Encoding.UTF8)
                 Dim s() As String
 
                 With dgvConnect
@@ -125,6 +126,7 @@ Public Class frmSettings
                 Return 0
 
             Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
                 MsgBox("OpenList: " & ex.Message)
                 Return -1
             End Try
@@ -139,8 +141,9 @@ Public Class frmSettings
         Dim r As Integer
 
         If IO.File.Exists(fname) Then
+            Dim sr As IO.StreamReader = Nothing
             Try
-                Dim sr As New IO.StreamReader(fname, System.Text.Encoding.Default)
+                sr = New IO.StreamReader(fname, System.Text.Encoding.Default)
                 Dim s() As String
 
                 With en_dgvNetCam
@@ -168,6 +171,7 @@ Public Class frmSettings
                 Return 0
 
             Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
                 MsgBox("OpenListNet: " & ex.Message)
                 Return -1
             End Try
@@ -190,9 +194,11 @@ Public Class frmSettings
 
             With dgvConnect
                 For i = 0 To dgvConnect.Rows.Count - 1
-                    ' Empty cells are filled with "" in the grid itself, not only in the file.
+                    ' Empty cells are filled in the grid itself, not only in the file: an empty
+                    ' boot cell (a row from a four-field line) with False, which CBool reads back,
+                    ' and the others with "".
                     If IsNothing(.Rows(i).Cells(0).Value) Then .Rows(i).Cells(0).Value = ""
-                    If IsNothing(.Rows(i).Cells(1).Value) Then .Rows(i).Cells(1).Value = ""
+                    If IsNothing(.Rows(i).Cells(1).Value) Then .Rows(i).Cells(1).Value = False
                     If IsNothing(.Rows(i).Cells(2).Value) Then .Rows(i).Cells(2).Value = ""
                     If IsNothing(.Rows(i).Cells(3).Value) Then .Rows(i).Cells(3).Value = ""
                     If IsNothing(.Rows(i).Cells(4).Value) Then .Rows(i).Cells(4).Value = ""
@@ -246,7 +252,7 @@ Public Class frmSettings
     End Function
 
     Friend Shared Sub LoadKensaPar(ByVal fname As String)
-        Dim stream As System.IO.FileStream
+        Dim stream As System.IO.FileStream = Nothing
         Dim xs As System.Xml.Serialization.XmlSerializer
 
         If IsNothing(kp) Then kp = New KensaPar
@@ -256,6 +262,7 @@ Public Class frmSettings
             kp = CType(xs.Deserialize(stream), KensaPar)
             stream.Close()
         Catch ex As Exception
+            If stream IsNot Nothing Then stream.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -706,6 +713,7 @@ Public Class frmSettings
     Private Sub en_btnTest_Click(sender As Object, e As EventArgs) Handles en_btnTest.Click
         Dim i As Integer
 
+        If en_dgvNetCam.CurrentCell Is Nothing Then Exit Sub
         ' The button is disabled while AcquireImage pumps messages, so a second click cannot start
         ' another download.
         en_btnTest.Enabled = False
@@ -714,20 +722,24 @@ Public Class frmSettings
 
         AcquireImage(en_dgvNetCam.Item(3, i).Value.ToString(), en_dgvNetCam.Item(4, i).Value.ToString(), en_dgvNetCam.Item(5, i).Value.ToString(), tmpfname)
 
-        Dim fs As IO.FileStream
+        Dim fs As IO.FileStream = Nothing
         Try
             ' The old image is disposed before it is replaced.
             If Not IsNothing(frmImgView.pctImageView.Image) Then frmImgView.pctImageView.Image.Dispose()
 
             fs = New IO.FileStream(tmpfname, IO.FileMode.Open)
             With frmImgView
-                .pctImageView.Image = System.Drawing.Bitmap.FromStream(fs)
+                ' A copy is shown, since an image read from a stream needs that stream open.
+                Using img As System.Drawing.Image = System.Drawing.Bitmap.FromStream(fs)
+                    .pctImageView.Image = New System.Drawing.Bitmap(img)
+                End Using
                 fs.Close()
                 .pctImageView.Refresh()
                 .Text = "Network camera image (" & .pctImageView.Image.Width.ToString & "x" & .pctImageView.Image.Height.ToString & ")"
                 If Not .Visible Then .Show(frmMain)
             End With
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             lblStatus.Text = ex.Message
         End Try
 
@@ -824,15 +836,21 @@ Public Class frmSettings
         Dim sTmp As String
         Dim fname As String
 
+        If en_dgvNetCam.CurrentCell Is Nothing Then Exit Sub
         en_btnSetMaster.Enabled = False
 
         i = en_dgvNetCam.CurrentCell.RowIndex
 
-        AcquireImage(en_dgvNetCam.Item(3, i).Value.ToString(), en_dgvNetCam.Item(4, i).Value.ToString(), en_dgvNetCam.Item(5, i).Value.ToString(), tmpfname)
+        ' A failed download (its reason is in lblStatus) leaves no snapshot to keep as the master.
+        If AcquireImage(en_dgvNetCam.Item(3, i).Value.ToString(), en_dgvNetCam.Item(4, i).Value.ToString(), en_dgvNetCam.Item(5, i).Value.ToString(), tmpfname) <> 0 Then
+            en_btnSetMaster.Enabled = True
+            Exit Sub
+        End If
 
         fname = MakeFName(Lang.s.NAME_MASTER_FILE, frmMain.appdata_local_path & "\Master", "JPG")
         If fname <> "" Then
-            IO.File.Copy(tmpfname, fname)
+            ' The save dialog has already asked before an existing file is replaced.
+            IO.File.Copy(tmpfname, fname, True)
 
             sTmp = frmMain.Communicate(-1, "M2", 1, True)
             sTmp = frmMain.Communicate(-1, "M0," & fname, 1, True)
@@ -850,6 +868,7 @@ Public Class frmSettings
     End Sub
 
     Private Sub btnInspect_Click(sender As Object, e As EventArgs) Handles btnInspect.Click
+        If en_dgvNetCam.CurrentCell Is Nothing Then Exit Sub
         btnInspect.Enabled = False
         NetCamInspect(en_dgvNetCam.CurrentCell.RowIndex)
         btnInspect.Enabled = True
@@ -870,7 +889,8 @@ Public Class frmSettings
             sTmp = frmMain.Communicate(-1, "M0," & tt, 1, True)
         End If
 
-        AcquireImage(en_dgvNetCam.Item(3, r).Value.ToString(), en_dgvNetCam.Item(4, r).Value.ToString(), en_dgvNetCam.Item(5, r).Value.ToString(), tmpfname)
+        ' A failed download gives no answer, as a failed command does, instead of inspecting an old snapshot.
+        If AcquireImage(en_dgvNetCam.Item(3, r).Value.ToString(), en_dgvNetCam.Item(4, r).Value.ToString(), en_dgvNetCam.Item(5, r).Value.ToString(), tmpfname) <> 0 Then Return ""
 
         '検査
         sTmp = frmMain.Communicate(-1, "T0," & tmpfname, 1, True)
@@ -958,6 +978,7 @@ Public Class frmSettings
         Dim iSel As Integer
 
         With dgvConnect
+            If .CurrentCell Is Nothing Then Exit Sub
             iSel = .CurrentCell.RowIndex
 
             If iSel = 0 Then Exit Sub
@@ -978,6 +999,7 @@ Public Class frmSettings
         Dim iSel As Integer
 
         With dgvConnect
+            If .CurrentCell Is Nothing Then Exit Sub
             iSel = .CurrentCell.RowIndex
 
             If iSel = .Rows.Count - 1 Then Exit Sub
@@ -1206,22 +1228,27 @@ Public Class frmSettings
     End Function
 
     Private Sub btnLst_Kidou_Click(sender As Object, e As EventArgs) Handles btnLst_Kidou.Click
+        If dgvConnect.CurrentRow Is Nothing Then Exit Sub
         KobetsuKidou(dgvConnect.CurrentRow.Index, dgvConnect.Rows(dgvConnect.CurrentRow.Index).Cells(0).Value)
     End Sub
 
     Private Sub btnLst_Lock_Click(sender As Object, e As EventArgs) Handles btnLst_Lock.Click
+        If dgvConnect.CurrentRow Is Nothing Then Exit Sub
         KobetsuLock(dgvConnect.CurrentRow.Index)
     End Sub
 
     Private Sub btnLst_LockRelease_Click(sender As Object, e As EventArgs) Handles btnLst_LockRelease.Click
+        If dgvConnect.CurrentRow Is Nothing Then Exit Sub
         KobetsuUnlock(dgvConnect.CurrentRow.Index)
     End Sub
 
     Private Sub btnLst_SetMaster_Click(sender As Object, e As EventArgs) Handles btnLst_SetMaster.Click
+        If dgvConnect.CurrentRow Is Nothing Then Exit Sub
         KobetsuSetMaster(dgvConnect.CurrentRow.Index, dgvConnect.CurrentRow.Cells(3).Value.ToString)
     End Sub
 
     Private Sub btnLst_Exit_Click(sender As Object, e As EventArgs) Handles btnLst_Exit.Click
+        If dgvConnect.CurrentRow Is Nothing Then Exit Sub
         KobetsuExit(dgvConnect.CurrentRow.Index, True)
     End Sub
 

@@ -48,7 +48,7 @@ Public Class frmUsbio
         Public InputReportByteLength As Short
         Public OutputReportByteLength As Short
         Public FeatureReportByteLength As Short
-        <MarshalAs(UnmanagedType.ByValArray, SizeConst:=16)> Public Reserved() As Short
+        <MarshalAs(UnmanagedType.ByValArray, SizeConst:=17)> Public Reserved() As Short
         Public NumberLinkCollectionNodes As Short
         Public NumberInputButtonCaps As Short
         Public NumberInputValueCaps As Short
@@ -118,7 +118,7 @@ Public Class frmUsbio
         ByVal Arguments As Integer) As Integer
 
     Declare Function HidD_FreePreparsedData Lib "hid.dll" ( _
-        ByRef PreparsedData As Int32) As Integer
+        ByVal PreparsedData As Int32) As Integer
 
     Declare Function HidD_GetAttributes Lib "hid.dll" ( _
         ByVal HidDeviceObject As Integer, _
@@ -307,6 +307,7 @@ Public Class frmUsbio
                 '     Copy the first four bytes of the unmanaged buffer (cbSize) to the
                 '     managed buffer
                 RtlMoveMemory(detailDataBuffer(0), pBuffer, 4)
+                Marshal.FreeHGlobal(pBuffer)
                 ' Pinning keeps the array at a fixed address while setupapi writes into it.
                 ' bufferSize holds that address, not a size, and it must not be used after
                 ' gch.Free.
@@ -363,6 +364,8 @@ Public Class frmUsbio
 
                         ' Get the device's capablities
                         HidP_GetCaps(PreparsedData, Capabilities)
+                        HidD_FreePreparsedData(PreparsedData)
+                        SetupDiDestroyDeviceInfoList(DeviceInfoSet)
 
                         ' Keeps a second Connect from overwriting HidDevice while it is open.
                         btnConnect.Enabled = False
@@ -372,8 +375,9 @@ Public Class frmUsbio
                     Else
 
                         ' Closing before moving to the next index keeps only the matching device's
-                        ' handle open.
+                        ' handle open; HidDevice goes back to invalid so that nothing uses it again.
                         Result = CloseHandle(HidDevice)
+                        HidDevice = INVALID_HANDLE_VALUE
 
                     End If
 
@@ -382,6 +386,7 @@ Public Class frmUsbio
                 i = i + 1
 
             Loop
+            SetupDiDestroyDeviceInfoList(DeviceInfoSet)
 
         Catch ex As Exception
             MsgBox("I/O controller connection failed.", MsgBoxStyle.Exclamation)
@@ -391,7 +396,7 @@ Public Class frmUsbio
 
     Friend Function Disconnect() As Integer
 
-        If HidDevice <> -1 Then CloseHandle(HidDevice)
+        If HidDevice <> -1 Then CloseHandle(HidDevice) : HidDevice = -1
 
     End Function
 
@@ -493,10 +498,13 @@ Public Class frmUsbio
         WriteFile(HidDevice, OutputReportBuffer(0), Capabilities.OutputReportByteLength, Written, 0)
 
         'wait until sequence number matches
+        ' As in SendAndRecv, at most 100 reports are read; the 100th mismatch ends in ErrReport.
+        i = 0
         Do
-            ' This loop has no retry limit and keeps reading until the typed sequence comes back.
             ReadFile(HidDevice, InputReportBuffer(0), Capabilities.InputReportByteLength, Received, 0)
             If CByte(txtSendSeq.Text) = InputReportBuffer(64) Then Exit Do
+            i = i + 1
+            If i > 99 Then Err.Raise(vbObjectError, , "SendRecv: no reply with the sequence number from the I/O unit.")
         Loop
 
         ' Prefixing "0" and keeping two characters pads to two hex digits: 5 gives "05", &HAB
@@ -527,9 +535,12 @@ ErrReport:
     End Sub
 
     Private Sub btnPort2OutputCont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPort2OutputCont.Click
-        ' The box is hex without prefix: "FF" gives 255, while "100" or an empty box throws here,
-        ' outside P2OutCont's Try.
-        P2OutCont(CByte("&H" & txtPort2.Text))
+        ' The box is hex without prefix: "FF" gives 255, while "100" or an empty box is reported.
+        Try
+            P2OutCont(CByte("&H" & txtPort2.Text))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Friend Function P2OutCont(ByVal outbyte As Byte) As Integer
@@ -579,7 +590,11 @@ ErrReport:
     End Function
 
     Private Sub btnP1Output_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnP1Output.Click
-        P1Out(CByte("&H" & txtPort2.Text))
+        Try
+            P1Out(CByte("&H" & txtPort2.Text))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     ''' <summary>

@@ -132,6 +132,7 @@ Public Class Std
             MakeFName = ""
         End If
 
+        saveFileDialog1.Dispose()
     End Function
     '-----------------------------------------------------------------------------------
     Public Shared Function SaveXML(fname As String, ByRef init As Object) As Integer
@@ -308,9 +309,8 @@ Public Class USBIO
         Dim errnum As Integer
         While ret <= 10
             errnum = uio_inp(InpDat, Port, p3)
-            ' A successful read that returns 0 is retried too. If all 11 tries read 0, the result
-            ' is 1.
-            If errnum = 0 And InpDat <> 0 Then Exit While
+            ' A successful read ends the tries, whatever the lines read (0 when all are low).
+            If errnum = 0 Then Exit While
             Application.DoEvents()
             ret += 1
         End While

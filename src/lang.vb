@@ -12,13 +12,15 @@ Public Class Lang
     ''' </summary>
     Friend Shared Function SaveLang() As Integer
 
+        Dim fs As FileStream = Nothing
         Try
             Dim serializer As New XmlSerializer(GetType(Sentences))
-            Dim fs As New FileStream("dummylang.xml", FileMode.Create)
+            fs = New FileStream("dummylang.xml", FileMode.Create)
 
             serializer.Serialize(fs, s)
             fs.Close()
         Catch
+            If fs IsNot Nothing Then fs.Close()
             Return -1
         End Try
     End Function
@@ -28,9 +30,10 @@ Public Class Lang
     ''' previous texts stay.
     ''' </summary>
     Friend Shared Function LoadLang(ByVal locale_symbol As String) As Integer
+        Dim fs As FileStream = Nothing
         Try
             Dim serializer As New XmlSerializer(GetType(Sentences))
-            Dim fs As New FileStream(frmMain.appdata_local_path & "\" & locale_symbol & ".xml", FileMode.Open)
+            fs = New FileStream(frmMain.appdata_local_path & "\" & locale_symbol & ".xml", FileMode.Open)
             Dim settings As New XmlReaderSettings()
             ' DTDs are rejected and no external resources are resolved.
             settings.DtdProcessing = DtdProcessing.Prohibit
@@ -41,6 +44,7 @@ Public Class Lang
             fs.Close()
             If s Is Nothing = True Then Return -1
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             Return -1
         End Try

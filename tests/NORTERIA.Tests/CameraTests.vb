@@ -133,7 +133,9 @@ Public Class CameraTests
         Assert.AreEqual("Download completed.", S.lblStatus.Text)
 
         Dim copy As String = Dir & "/copy.jpg"
+        IO.File.WriteAllText(copy, "older file")
         Answers.Enqueue(copy)
+        Answers.Enqueue(MsgBoxResult.Yes)
         v.SaveAsToolStripMenuItem.PerformClick()
         Pump()
         Assert.AreEqual(IO.File.ReadAllBytes(Dir & "/nc.jpg"), IO.File.ReadAllBytes(copy))
@@ -149,15 +151,24 @@ Public Class CameraTests
         Assert.IsFalse(P.Forms.frmImgView.Visible)
         Assert.AreNotEqual("", S.lblStatus.Text)
         Assert.IsTrue(S.en_btnTest.Enabled)
+
+        Answers.Enqueue(Dir & "/Master/stale.jpg")
+        Click(S.en_btnSetMaster)
+        Assert.IsFalse(IO.File.Exists(Dir & "/Master/stale.jpg"))
+        Assert.IsTrue(S.en_btnSetMaster.Enabled)
     End Sub
 
     <Test>
     Public Sub SetMasterAndInspectThroughTheInspector()
         Dim img As String = Camera()
         Inspector()
+        Picture(Dir & "/Master/line1.jpg", 32, Drawing.Color.Red)
         Answers.Enqueue(Dir & "/Master/line1.jpg")
+        Answers.Enqueue(MsgBoxResult.Yes)
         Click(S.en_btnSetMaster)
-        Assert.IsEmpty(Shown)
+        Assert.AreEqual(1, Shown.Count)
+        StringAssert.Contains("line1.jpg", Shown(0))
+        Shown.Clear()
         Assert.AreEqual(IO.File.ReadAllBytes(img), IO.File.ReadAllBytes(Dir & "/Master/line1.jpg"))
         Assert.AreEqual("line1.jpg", S.en_dgvNetCam(1, 0).Value)
         Assert.AreEqual("0", S.NetCamInspect(0))

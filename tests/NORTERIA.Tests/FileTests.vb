@@ -67,4 +67,20 @@ Public Class FileTests
         Assert.AreEqual(2, S.cboRetry.SelectedIndex)
         Assert.AreEqual(2, P.Forms.frmMain.dgvKobetsu.Rows.Count)
     End Sub
+
+    <Test>
+    Public Sub FourFieldListIsSavedInTheSixFieldLayoutAndLoadsAgain()
+        SaveAs("old.xml", 0)
+        Shown.Clear()
+        IO.File.WriteAllText(Settings("old_list.txt"), "True,,localhost,50001" & vbCrLf & "False,,localhost,50002" & vbCrLf)
+        Answers.Enqueue(Settings("old.xml"))
+        Click(S.btnSettingFName)
+        Click(S.btnSaveSettings)
+        Assert.AreEqual("0,False,True,,localhost,50001", IO.File.ReadAllLines(Settings("old_list.txt"))(0))
+        Answers.Enqueue(Settings("old.xml"))
+        Click(S.btnSettingFName)
+        Assert.AreEqual(2, S.dgvConnect.Rows.Count)
+        Assert.AreEqual(False, S.dgvConnect.Rows(1).Cells(2).Value)
+        Assert.IsEmpty(Shown)
+    End Sub
 End Class

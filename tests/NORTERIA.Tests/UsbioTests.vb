@@ -23,5 +23,13 @@ Public Class UsbioTests
         Click(u.btnPort2Input)
         StringAssert.StartsWith("P2Input: I/O controller SendAndRecv failed.", LastShown())
         Assert.IsTrue(P.Forms.frmMain.tryconnect)
+
+        Shown.Clear()
+        u.txtPort2.Text = ""
+        Click(u.btnPort2OutputCont)
+        u.txtPort2.Text = "100"
+        Click(u.btnP1Output)
+        Assert.AreEqual(2, Shown.Count)
+        Assert.AreEqual(64, Runtime.InteropServices.Marshal.SizeOf(GetType(NORTERIA.frmUsbio.HIDP_CAPS)))
     End Sub
 End Class
