@@ -21,7 +21,7 @@ Public Class frmUsbio
     ''' </summary>
     Public MyProductIDs() As Int16 = {&H110, &H111, &H120, &H121}
     ' One of these productIDs must also be present for the application to work
-    Public HidDevice As Integer = -1
+    Public HidDevice As Integer = INVALID_HANDLE_VALUE
     ''' <summary>
     ''' Filled only by a successful Connect. Until then every length is 0 and any report buffer
     ''' sized from it is empty.
@@ -196,8 +196,8 @@ Public Class frmUsbio
 
     Declare Function GetTickCount Lib "kernel32" () As Int32
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If HidDevice <> -1 Then CloseHandle(HidDevice)
+    Private Sub frmUsbio_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If HidDevice <> INVALID_HANDLE_VALUE Then CloseHandle(HidDevice)
     End Sub
 
     ''' <summary>
@@ -225,12 +225,12 @@ Public Class frmUsbio
         Dim deviceInfoData As SP_DEVINFO_DATA
         Dim deviceInterfaceData As SP_DEVICE_INTERFACE_DATA
         Dim deviceInterfaceDetailData As SP_DEVICE_INTERFACE_DETAIL_DATA
-        Dim hidHandle As GUID
+        Dim hidGuid As GUID
         Dim i As Integer
         Dim pBuffer As IntPtr
         Dim Result As Int32
         Dim gch As GCHandle
-        Dim bufferSize As Int32
+        Dim detailDataAddress As Int32
         Dim detailSize As Int32
         Dim requiredSize As Int32
         Dim security As SECURITY_ATTRIBUTES
@@ -247,9 +247,9 @@ Public Class frmUsbio
             ' Get the device's HID GUID (Windows defines this GUID in the HID.dll)
             ' and get a DeviceInfoSet for all present HID devices.
 
-            Result = HidD_GetHidGuid(hidHandle)
+            Result = HidD_GetHidGuid(hidGuid)
 
-            DeviceInfoSet = SetupDiGetClassDevs(hidHandle, Nothing, 0, _
+            DeviceInfoSet = SetupDiGetClassDevs(hidGuid, Nothing, 0, _
                             DIGCF_DEVICEINTERFACE Or DIGCF_PRESENT)
 
             ' Step through the available devices looking for the one
@@ -267,7 +267,7 @@ Public Class frmUsbio
 
                 deviceInterfaceData.cbSize = Marshal.SizeOf(deviceInterfaceData)
                 Result = SetupDiEnumDeviceInterfaces(DeviceInfoSet, 0, _
-                            hidHandle, i, deviceInterfaceData)
+                            hidGuid, i, deviceInterfaceData)
 
                 If Result = 0 Then Exit Do ' Couldn't find a device
 
@@ -309,12 +309,11 @@ Public Class frmUsbio
                 RtlMoveMemory(detailDataBuffer(0), pBuffer, 4)
                 Marshal.FreeHGlobal(pBuffer)
                 ' Pinning keeps the array at a fixed address while setupapi writes into it.
-                ' bufferSize holds that address, not a size, and it must not be used after
-                ' gch.Free.
+                ' detailDataAddress must not be used after gch.Free.
                 gch = GCHandle.Alloc(detailDataBuffer, GCHandleType.Pinned)
-                bufferSize = gch.AddrOfPinnedObject.ToInt32
+                detailDataAddress = gch.AddrOfPinnedObject.ToInt32
                 Result = SetupDiGetDeviceInterfaceDetail(DeviceInfoSet, deviceInterfaceData, _
-                        bufferSize, detailSize, requiredSize, 0)
+                        detailDataAddress, detailSize, requiredSize, 0)
 
                 ' Skip over cbsize (4 bytes) to get the address of the devicePathName
                 ' Get the String containing the devicePathName.
@@ -396,7 +395,7 @@ Public Class frmUsbio
 
     Friend Function Disconnect() As Integer
 
-        If HidDevice <> -1 Then CloseHandle(HidDevice) : HidDevice = -1
+        If HidDevice <> INVALID_HANDLE_VALUE Then CloseHandle(HidDevice) : HidDevice = INVALID_HANDLE_VALUE
 
     End Function
 
