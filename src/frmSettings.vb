@@ -75,7 +75,6 @@ Public Class frmSettings
     End Sub
 
     Private Function OpenList(ByVal fname As String) As Integer
-        Dim i As Integer
         Dim r As Integer
 
         ' Returns 0 when the list is loaded, 1 when the file is absent (the grid is left
@@ -137,7 +136,6 @@ Public Class frmSettings
     End Function
 
     Private Function OpenListNet(ByVal fname As String) As Integer
-        Dim i As Integer
         Dim r As Integer
 
         If IO.File.Exists(fname) Then
@@ -314,9 +312,6 @@ Public Class frmSettings
         Dim ids() As Integer    'row index
         Dim urls() As String    'camera ip
         Dim ports() As Integer  'ei port no.
-
-        Dim r As Integer
-        Dim s() As String
 
         Dim bchanged As Boolean
 
@@ -613,16 +608,13 @@ Public Class frmSettings
         Dim r As Integer
 
         Dim i As Integer
-        Dim j As Integer
 
         'カメラ状態を初期化
         frmMain.dgvKobetsu.Rows.Clear()
 
         Dim dgv As DataGridView = dgvConnect
-        j = 2
         If (frmMain.norteria_fnc = 1) Then
             dgv = en_dgvNetCam
-            j = 0
         End If
 
         ' Adds one main-window row per list row. In mode 0 a non-numeric ID stops the rebuild,
@@ -880,13 +872,11 @@ Public Class frmSettings
         'マスター画像
         If Not IsNothing(en_dgvNetCam.Item(1, r).Value) AndAlso en_dgvNetCam.Item(1, r).Value.ToString.Length > 4 Then
             ' The master is sent only when the cell holds more than four characters.
-            Dim tt As String =
-            en_dgvNetCam.Item(1, r).Value.ToString
+            Dim masterfname As String = en_dgvNetCam.Item(1, r).Value.ToString
             ' A name with no directory part is taken from the Master folder under
             ' appdata_local_path.
-            If IO.Path.GetDirectoryName(tt) = "" Then tt =
-                frmMain.appdata_local_path & "\Master\" & tt
-            sTmp = frmMain.Communicate(-1, "M0," & tt, 1, True)
+            If IO.Path.GetDirectoryName(masterfname) = "" Then masterfname = frmMain.appdata_local_path & "\Master\" & masterfname
+            sTmp = frmMain.Communicate(-1, "M0," & masterfname, 1, True)
         End If
 
         ' A failed download gives no answer, as a failed command does, instead of inspecting an old snapshot.

@@ -42,7 +42,7 @@ Public Class Lang
 
             s = serializer.Deserialize(reader)
             fs.Close()
-            If s Is Nothing = True Then Return -1
+            If s Is Nothing Then Return -1
         Catch ex As Exception
             If fs IsNot Nothing Then fs.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
